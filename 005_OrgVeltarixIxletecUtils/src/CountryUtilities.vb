@@ -188,7 +188,7 @@ Public NotInheritable Class CountryUtilities
    {"OM", New Country("OMN", "Oman", "512", RegionsOM.IsoRegionsOM, "OMR", Nothing)},
    {"PK", New Country("PAK", "Pakistan", "586", RegionsPK.IsoRegionsPK, "PKR", Nothing)},
    {"PW", New Country("PLW", "Palau", "585", RegionsPW.IsoRegionsPW, "USD", Nothing)},
-   {"PS", New Country("PSE", "Palestine, State of", "275", RegionsPS.IsoRegionsPS, Nothing)},
+   {"PS", New Country("PSE", "Palestine, State of", "275", RegionsPS.IsoRegionsPS)},
    {"PA", New Country("PAN", "Panama", "591", RegionsPA.IsoRegionsPA, "USD", Nothing)},
    {"PG", New Country("PNG", "Papua New Guinea", "598", RegionsPG.IsoRegionsPG, "PGK", Nothing)},
    {"PY", New Country("PRY", "Paraguay", "600", RegionsPY.IsoRegionsPY, "PYG", Nothing)},
