@@ -1505,9 +1505,9 @@ Public Class RequestFlowEngine
             If DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
                 sRequestNumber = msRequestNumber
                 Try
+                    msRequestNumber = vsRequestNumber
                     'Replace all the tokens from the SQL sentence for the actual values (replace for actual values from the request data and Library data)
                     sSQLExpression = ReplaceTokensInSqlString(vsSQLExpression)
-                    msRequestNumber = vsRequestNumber
                     bResult = EvaluateEventSQLExpression(sSQLExpression, oDBConnection)
                 Finally
                     msRequestNumber = sRequestNumber
