@@ -731,8 +731,8 @@ Public NotInheritable Class XMLUtilities
 
             Dim sPreamble As String = Encoding.UTF8.GetString(Encoding.UTF8.GetPreamble)
 
-            If vsXML.StartsWith(sPreamble) Then
-                vsXML.Remove(0, sPreamble.Length)
+            If vsXML.StartsWith(sPreamble, StringComparison.Ordinal) Then
+                vsXML = vsXML.Remove(0, sPreamble.Length)
             End If
 
             Using oStringReaderXML As New StringReader(vsXML)

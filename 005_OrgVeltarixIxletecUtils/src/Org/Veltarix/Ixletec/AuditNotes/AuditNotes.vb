@@ -103,6 +103,7 @@ Namespace Global.Org.Veltarix.Ixletec.AuditNotes
                     End If
 
                 Finally
+                    If oImpersonation IsNot Nothing Then oImpersonation.EndImpersonation()
                     oImpersonation = Nothing
                 End Try
 

@@ -134,6 +134,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                         oAlias.EndImpersonation()
                     End If
                 Finally
+                    If oAlias IsNot Nothing Then oAlias.EndImpersonation()
                     oAlias = Nothing
                 End Try
 
@@ -198,6 +199,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                             oAlias.EndImpersonation()
                         End If
                     Finally
+                        If oAlias IsNot Nothing Then oAlias.EndImpersonation()
                         oAlias = Nothing
                     End Try
 

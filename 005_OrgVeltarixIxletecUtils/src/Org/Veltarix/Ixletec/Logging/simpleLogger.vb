@@ -208,6 +208,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                         End Try
 
                     Finally
+                        If oAlias IsNot Nothing Then oAlias.EndImpersonation()
                         oAlias = Nothing
                     End Try
                 Else
@@ -342,6 +343,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                         WriteToWindowsLog("Error trying to backup the Log file" & vbNewLine & ex.Message, EventLogEntryType.Error)
                         Throw ex
                     Finally
+                        If oAlias IsNot Nothing Then oAlias.EndImpersonation()
                         oAlias = Nothing
                     End Try
 

@@ -1,3 +1,4 @@
+Imports System.Runtime.InteropServices
 Imports System.Security.Principal
 
 Namespace Global.Org.Veltarix.Ixletec.Security
@@ -10,8 +11,10 @@ Namespace Global.Org.Veltarix.Ixletec.Security
         Private Const LOGON32_LOGON_INTERACTIVE As Integer = 2
         Private Const LOGON32_PROVIDER_DEFAULT As Integer = 0
 
-        Private Declare Ansi Function LogonUser Lib "advapi32.dll" Alias "LogonUserA" (ByVal lpszUsername As String, ByVal lpszDomain As String, ByVal lpszPassword As String,
-                                                                                       ByVal dwLogonType As Integer, ByVal dwLogonProvider As Integer, ByRef phToken As IntPtr) As Boolean
+        <DllImport("advapi32.dll", EntryPoint:="LogonUserA", CharSet:=CharSet.Ansi, SetLastError:=True)>
+        Private Shared Function LogonUser(ByVal lpszUsername As String, ByVal lpszDomain As String, ByVal lpszPassword As String,
+                                          ByVal dwLogonType As Integer, ByVal dwLogonProvider As Integer, ByRef phToken As IntPtr) As Boolean
+        End Function
 
         Private msUserName As String
         Private msDomain As String
