@@ -1138,8 +1138,8 @@ Public Class RequestFlowEngine
                 End Try
 
                 'Move the request forward from the main event of the new process, otherwise check-in the request
+                miEventID = iNewEventId
                 If bRegularMoveToNext AndAlso (iCurrentEventID > 0 And Not String.IsNullOrWhiteSpace(sQueueType)) Then
-                    miEventID = iNewEventId
                     msUpdateStatus = vsNewStatus
                     bRequestMoved = MoveToNextEvent(True)
                 Else
