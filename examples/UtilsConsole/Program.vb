@@ -1,4 +1,5 @@
 Imports Org.Veltarix.Ixletec.AuditNotes
+Imports Org.Veltarix.Ixletec.DatabaseConnection
 Imports Org.Veltarix.Ixletec.Logging
 
 ''' <summary>
@@ -13,7 +14,7 @@ Module Program
         If vsArgs.Length < 2 Then
             Console.WriteLine("Usage: UtilsConsole.exe country <code|name> | region <code|name> [country code] | currency <code|name>" & vbLf &
                               "       | xml <file.xml> <element> | json <json text> <attribute> | notes <catalogue.xml> <code> [data] [part]" & vbLf &
-                              "       | log <folder> <message>")
+                              "       | log <folder> <message> | connect <server> <database> <user> <password> [schema]")
             Return 1
         End If
 
@@ -55,6 +56,18 @@ Module Program
                 Dim oLogger As New SimpleLogger(vsArgs(1), "UtilsConsole")
                 oLogger.WriteToAppLog(vsArgs(2), True)
                 Console.WriteLine("Written to " & System.IO.Path.Combine(vsArgs(1), "UtilsConsole.log"))
+            Case "connect"
+                Dim oConn As SqlClient.SqlConnection = Nothing
+                Dim sMsgErr As String = ""
+                Dim oSettings As New DatabaseConnectionSettings With {.DBServer = vsArgs(1), .DBName = vsArgs(2), .DBUserName = vsArgs(3), .DBUserPass = vsArgs(4),
+                                                                      .DBSchemaName = If(vsArgs.Length > 5, vsArgs(5), "")}
+                If DatabaseConnectionManager.EstablishDBConnection(oSettings, oConn, sMsgErr) Then
+                    Console.WriteLine("Connected to " & oConn.DataSource & ", database " & oConn.Database)
+                    oConn.Close()
+                Else
+                    Console.WriteLine(sMsgErr)
+                    Return 1
+                End If
             Case Else
                 Console.WriteLine("Unknown command: " & vsArgs(0))
                 Return 1
