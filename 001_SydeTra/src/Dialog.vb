@@ -66,7 +66,7 @@ Public Class Dialog
 
     End Function
 
-    Sub SaveFileDialog(Optional ByVal vsDialogTitle As String = "Ixletec", Optional ByVal vsFilter As String = "All files (*.*)|*.*", Optional ByVal vsFileName As String = "")
+    Function SaveFileDialog(Optional ByVal vsDialogTitle As String = "Ixletec", Optional ByVal vsFilter As String = "All files (*.*)|*.*", Optional ByVal vsFileName As String = "") As String
 
         Dim obj As New System.Windows.Forms.SaveFileDialog
 
@@ -82,7 +82,11 @@ Public Class Dialog
 
             obj.FileName = vsFileName
 
-            obj.ShowDialog()
+            If obj.ShowDialog() = DialogResult.OK Then
+                SaveFileDialog = obj.FileName
+            Else
+                SaveFileDialog = ""
+            End If
 
         Catch ex As Exception
             Throw ex
@@ -93,6 +97,6 @@ Public Class Dialog
         End Try
 
 
-    End Sub
+    End Function
 
 End Class
