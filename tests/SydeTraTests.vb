@@ -291,8 +291,9 @@ Public Class SydeTraTests
         Dim oTimer As New Timer() With {.Interval = 200}
         AddHandler oTimer.Tick,
             Sub()
+                Dim oForm As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                If oForm Is Nothing Then Return
                 oTimer.Stop()
-                Dim oForm As Form = Application.OpenForms(Application.OpenForms.Count - 1)
                 If Not bAccept Then
                     oForm.Close()
                     Return
