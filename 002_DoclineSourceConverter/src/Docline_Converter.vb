@@ -941,8 +941,10 @@ Public Class Docline_Converter
         Dim output_ide_format As String = "yyyyMMdd-HHmmss"
         Dim DateTime As String = Date.Now.ToString(output_ide_format)
         ' Replace removes every occurrence of the extension text: "req.html" gives "req", and
-        ' "a.html.html" gives "a".
-        Dim source_file_name As String = File_Docline_Source.Name.Replace(File_Docline_Source.Extension, String.Empty)
+        ' "a.html.html" gives "a". A name without extension (a dropped file) is kept whole, since
+        ' Replace throws on an empty search text.
+        Dim source_file_name As String = File_Docline_Source.Name
+        If File_Docline_Source.Extension <> String.Empty Then source_file_name = source_file_name.Replace(File_Docline_Source.Extension, String.Empty)
         ' E.g. "req - yyyyMMdd-HHmmss.txt" with the current time filled in.
         Output_Filename = source_file_name & " - " & DateTime & File_Extension
     End Sub
