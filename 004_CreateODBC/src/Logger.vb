@@ -1,8 +1,7 @@
-Imports Org.Veltarix.Ixletec.Logging
-
 ''' <summary>
-''' The program's log: each entry goes to LogPathName\LogFileName through the Utils part's
-''' SimpleLogger. The folder is made first, since SimpleLogger writes nothing into a missing one.
+''' The program's log: each entry is appended to LogPathName\LogFileName, the folder being made
+''' first. (The Utils part's SimpleLogger does not fit: it adds ".log" to the name itself and
+''' refuses an empty name, while the name here already ends in ".log".)
 ''' </summary>
 Public Class Logger
 
@@ -10,12 +9,12 @@ Public Class Logger
     Public Property LogPathName As String
 
     ''' <summary>
-    ''' Appends the message and its detail (e.g. a stack trace) to the log file.
+    ''' Appends the time, the message and its detail (e.g. a stack trace) to the log file.
     ''' </summary>
     Public Sub WriteToLog(ByVal vsMessage As String, ByVal vsDetail As String)
         System.IO.Directory.CreateDirectory(LogPathName)
-        Dim oLog As New SimpleLogger(LogPathName, System.IO.Path.GetFileNameWithoutExtension(LogFileName))
-        oLog.WriteToAppLog(vsMessage & vbNewLine & vsDetail, True)
+        System.IO.File.AppendAllText(System.IO.Path.Combine(LogPathName, LogFileName),
+                                     Now.ToString() & " " & vsMessage & vbNewLine & vsDetail & vbNewLine)
     End Sub
 
 End Class
