@@ -9,15 +9,30 @@ Imports IxletecRequestFlow = Org.Veltarix.Ixletec.RequestFlow
 ''' The Create ODBC Utility (004). Each job test runs the real Main form under Xvfb on a thread of
 ''' its own (timers left by a closed form die with its thread). The program reads Ixletec.ini from
 ''' Application.StartupPath, which under the test runner is the runner's folder: the tests put the
-''' ini there and take it away. The host's ODBC setup is 004_CreateODBC/setup-odbc.sh (needs root).
+''' ini there and take it away. The host's ODBC setup is 004_CreateODBC/setup-odbc.sh (needs root),
+''' run once for the class with the DSN on one SQL Server stand-in (unixODBC keeps odbc.ini cached).
 ''' </summary>
 Public Class CreateODBCTests
+    Implements IClassFixture(Of CreateODBCTests.Host)
+
+    Public NotInheritable Class Host
+        Implements IDisposable
+        Public ReadOnly Server As New SqlServerStandIn()
+        Public Sub New()
+            SetUpHost("IxletecDSN", "127.0.0.1", Server.Port.ToString(), SqlServerStandIn.DatabaseName)
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Server.Dispose()
+        End Sub
+    End Class
+
+    Public Sub New(ByVal voHost As Host)
+    End Sub
 
     Private Shared ReadOnly msRoot As String = Application.StartupPath
     Private Shared ReadOnly msIni As String = Path.Combine(msRoot, "Ixletec.ini")
     Private Shared ReadOnly msSource As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../004_CreateODBC"))
     Private Shared ReadOnly msSample As String = File.ReadAllText(Path.Combine(msSource, "Ixletec.ini"))
-    Private Shared mbHostReady As Boolean
 
     Private Class RunResult
         Public Status As String = ""
@@ -33,7 +48,6 @@ Public Class CreateODBCTests
         Dim oProc As Process = Process.Start(New ProcessStartInfo("bash", """" & Path.Combine(msSource, "setup-odbc.sh") & """ " & String.Join(" ", vaDsn)) With {.UseShellExecute = False})
         oProc.WaitForExit()
         Assert.Equal(0, oProc.ExitCode)
-        mbHostReady = True
     End Sub
 
     ''' <summary>
@@ -41,7 +55,6 @@ Public Class CreateODBCTests
     ''' says so, or viSeconds pass. Message boxes are closed and kept as "caption|text".
     ''' </summary>
     Private Shared Function RunMain(ByVal vsIni As String, ByVal viSeconds As Integer, Optional ByVal voStop As Func(Of RunResult, Boolean) = Nothing) As RunResult
-        If Not mbHostReady Then SetUpHost()
         If vsIni Is Nothing Then File.Delete(msIni) Else File.WriteAllText(msIni, vsIni)
         If Directory.Exists(Path.Combine(msRoot, "Logs")) Then Directory.Delete(Path.Combine(msRoot, "Logs"), True)
         Dim oRes As New RunResult
@@ -93,6 +106,35 @@ Public Class CreateODBCTests
     End Function
 
 #Region "Jobs"
+
+    <Fact>
+    Public Sub WithIxletecIniItCreatesTheDsnAndItsConnectionWorks()
+        Registry.CurrentUser.DeleteSubKeyTree("SOFTWARE\ODBC\ODBC.INI\IxletecDSN", False)
+        Dim oRes As RunResult = RunMain(msSample, 90, AddressOf Closing)
+        Assert.StartsWith("Ixletec product was detected.", oRes.Status)
+        Assert.Equal({"freetds sql server"}, oRes.Drivers.Where(Function(s) s.Contains("freetds")))
+        Assert.Contains("1 seconds to Start.", oRes.Bar)
+        For Each sLine As String In {"Reading Ixletec.ini was Successful.", "Use Secure Database Connection: No",
+                                     "Creating new ixletec ODBC DSN entry was Successful.", "Testing new Ixletec ODBC DSN connection was Successful."}
+            Assert.Contains(sLine, oRes.Status)
+        Next
+        Assert.Equal({"Ixletec ODBC|Ixletec ODBC creation was Successful."}, oRes.Boxes)
+        Using oKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\ODBC\ODBC.INI\IxletecDSN")
+            Assert.EndsWith("/libtdsodbc.so", CStr(oKey.GetValue("Driver")))
+            Assert.Equal({"127.0.0.1", "IXLETEC", "Ixletec Hosted Client"}, {"Server", "Database", "Description"}.Select(Function(s) CStr(oKey.GetValue(s))))
+            Assert.Equal("freetds sql server", Registry.CurrentUser.OpenSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources").GetValue("IxletecDSN"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AWrongPasswordFailsTheConnectionTest()
+        Dim sIni As String = String.Join(vbLf, msSample.Split({vbLf}, StringSplitOptions.None).Select(Function(s) If(s.StartsWith("SqlUserPassword="), "SqlUserPassword=Wrong-1", s)))
+        Dim oRes As RunResult = RunMain(sIni, 90, AddressOf Closing)
+        Assert.Contains("Creating new ixletec ODBC DSN entry was Successful.", oRes.Status)
+        Assert.Contains("Error testing new ODBC DSN connection failed. Please contact support.", oRes.Status)
+        Assert.Equal({"Ixletec ODBC Error|Error testing new ODBC DSN connection. Please contact support."}, oRes.Boxes)
+        Assert.Contains("Login failed for user 'ixletec'", LogText())
+    End Sub
 
     <Fact>
     Public Sub WithoutIxletecIniItSaysSoAndClosesWhenTheCountdownEnds()
@@ -174,7 +216,7 @@ Public Class CreateODBCTests
     Public Sub AesGivesPlainValuesBackAndDecryptsTheEncryptedForm()
         Dim oAes As New IxletecRequestFlow.AES
         Dim sValue As String = msSample.Split({vbLf}, StringSplitOptions.None).First(Function(s) s.StartsWith("SqlUserPassword=")).Substring(16).Trim()
-        Assert.Equal("Ixl3tec!", oAes.CheckAndDecryptPassword(sValue, "IXL-2024-000123"))
+        Assert.Equal("Stand-in-2", oAes.CheckAndDecryptPassword(sValue, "IXL-2024-000123"))
         Assert.ThrowsAny(Of Exception)(Sub() oAes.CheckAndDecryptPassword(sValue, "IXL-2024-000124"))
         Assert.Equal("plain", oAes.CheckAndDecryptPassword("plain", "IXL-2024-000123"))
         Assert.Equal("", oAes.CheckAndDecryptPassword("", "IXL-2024-000123"))
@@ -183,7 +225,6 @@ Public Class CreateODBCTests
 
     <Fact>
     Public Sub DsnWritesItsKeysAsWindowsOdbcKeepsThem()
-        If Not mbHostReady Then SetUpHost()
         Dim oDsn As New IxletecRequestFlow.DSN With {.DSN = "IxlRuleDSN", .SERVER = "db1", .DATABASE = "IXL", .Encryption = "Y",
                                                       .Driver = "freetds sql server", .Description = "Rule", .DSNType = IxletecRequestFlow.DSN.DSN_TYPE.TYPE_USER}
         Assert.True(oDsn.CreateODBCDSN())
