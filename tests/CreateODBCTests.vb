@@ -26,9 +26,6 @@ Public Class CreateODBCTests
         End Sub
     End Class
 
-    Public Sub New(ByVal voHost As Host)
-    End Sub
-
     Private Shared ReadOnly msRoot As String = Application.StartupPath
     Private Shared ReadOnly msIni As String = Path.Combine(msRoot, "Ixletec.ini")
     Private Shared ReadOnly msSource As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../004_CreateODBC"))
