@@ -237,9 +237,13 @@ Friend Module ActiveXControlHelpers
             moLeaveHandlers.Remove(voHandler.Target)
             moLeaveHandlers.Add(voHandler.Target, voHandler)
         End If
+        HookLostFocus(voControl, voHandler)
+    End Sub
+
+    Private Sub HookLostFocus(ByVal voControl As Control, ByVal voHandler As EventHandler)
         AddHandler voControl.LostFocus, voHandler
         For Each oChild As Control In voControl.Controls
-            WireUpHandlers(oChild, voHandler)
+            HookLostFocus(oChild, voHandler)
         Next
     End Sub
 
