@@ -140,6 +140,18 @@ Public Class RequestFlowEngineTests
     End Sub
 
     <Fact>
+    Public Sub ACheckOutDoesNotCarryOverToTheNextSearch()
+        Dim oEngine As RequestFlowEngine = NewEngine("REQUEST_NUMBER = 'REQ000000002'")
+        oEngine.SearchQueue()
+        Assert.True(oEngine.CheckOutRequest())
+        oEngine.WhereClause = "REQUEST_NUMBER = 'REQ000000005'"
+        oEngine.SearchQueue()
+        Assert.False(oEngine.MoveToNextEvent())
+        Assert.Contains("another user: 'bob'", oEngine.LastErrorMessage)
+        Assert.Equal("1001|bob", Value("SELECT EVENT_ID, CHECKOUT_USERID FROM ID_QUEUE WHERE REQUEST_NUMBER = 'REQ000000005'"))
+    End Sub
+
+    <Fact>
     Public Sub MovesThroughExpressionsAndPassThroughEvents()
         Dim oEngine As RequestFlowEngine = NewEngine("EVENT_ID = 1001 AND CHECKOUT_USERID IS NULL")
         Assert.Equal(2, oEngine.SearchQueue())

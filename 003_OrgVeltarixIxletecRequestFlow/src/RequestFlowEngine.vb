@@ -438,6 +438,7 @@ Public Class RequestFlowEngine
             End If
 
             'Clear current record
+            mbRequestCheckedOut = False
             miEventID = 0
             msQueueType = ""
             msRequestStatus = ""
@@ -1008,6 +1009,7 @@ Public Class RequestFlowEngine
                 End Try
 
                 If iEventID > 0 And Not String.IsNullOrWhiteSpace(sQueueType) Then
+                    mbRequestCheckedOut = False
                     msRequestNumber = vsRequestNumber
                     miEventID = iEventID
                     msQueueType = sQueueType
@@ -1090,6 +1092,7 @@ Public Class RequestFlowEngine
                         oDBReader.Close()
                     End Using
 
+                    mbRequestCheckedOut = False
                     msRequestNumber = vsRequestNumber
                     miEventID = iCurrentEventID
                     msQueueType = sQueueType
