@@ -265,7 +265,7 @@ Public Class SydeTraTests
     End Sub
 
     <Fact>
-    Public Sub MenuSearchManualChecksCloseItem()
+    Public Sub MenuSearchManualChecksCloseItemAndRaisesClick()
         Dim oMenu As New SydeTra.MenuSearchManual()
         Using oHost As New Vb6Host(oMenu)
             Dim oStrip As MenuStrip = CType(oMenu.Controls(0), MenuStrip)
@@ -280,6 +280,14 @@ Public Class SydeTraTests
             Assert.True(oClose.Checked)
             oMenu.BackgroundColor = &HFFFF
             Assert.Equal(Color.FromArgb(255, 255, 0), CType(oMenu, Control).BackColor)
+
+            'A click on a top-level item (File, at 10,10) is the control's Click
+            AddHandler oMenu.Click, Sub() msLog &= "C"
+            For Each iMsg As Integer In {&H200, &H201, &H202} ' WM_MOUSEMOVE, WM_LBUTTONDOWN, WM_LBUTTONUP
+                Vb6Host.Send(oStrip, iMsg, If(iMsg = &H201, 1, 0), &HA000A)
+            Next
+            Assert.Equal("C", msLog)
+            CType(oStrip.Items(0), ToolStripMenuItem).HideDropDown()
         End Using
     End Sub
 

@@ -36,7 +36,7 @@ Partial Public Class MenuSearchManual
     Public Shadows Event Click()
     Public Event DblClick()
 
-    Private Sub InteropUserControl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
+    Private Sub InteropUserControl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click, mnuSearchManual.ItemClicked
         RaiseEvent Click()
     End Sub
 
