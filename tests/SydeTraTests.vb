@@ -44,9 +44,11 @@ Friend Class Vb6Host
         GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(voTarget, New Object() {oMsg})
     End Sub
 
-    Public Shared Sub Click(ByVal voTarget As Control)
-        Send(voTarget, &H201, 1) ' WM_LBUTTONDOWN
-        Send(voTarget, &H202, 0) ' WM_LBUTTONUP
+    ''' <summary>Moves the pointer onto the control (at viLParam: y in the high word, x in the low) and clicks there.</summary>
+    Public Shared Sub Click(ByVal voTarget As Control, Optional ByVal viLParam As Integer = &H50005)
+        Send(voTarget, &H200, 0, viLParam) ' WM_MOUSEMOVE
+        Send(voTarget, &H201, 1, viLParam) ' WM_LBUTTONDOWN
+        Send(voTarget, &H202, 0, viLParam) ' WM_LBUTTONUP
         Pump()
     End Sub
 
@@ -283,9 +285,7 @@ Public Class SydeTraTests
 
             'A click on a top-level item (File, at 10,10) is the control's Click
             AddHandler oMenu.Click, Sub() msLog &= "C"
-            For Each iMsg As Integer In {&H200, &H201, &H202} ' WM_MOUSEMOVE, WM_LBUTTONDOWN, WM_LBUTTONUP
-                Vb6Host.Send(oStrip, iMsg, If(iMsg = &H201, 1, 0), &HA000A)
-            Next
+            Vb6Host.Click(oStrip, &HA000A)
             Assert.Equal("C", msLog)
             CType(oStrip.Items(0), ToolStripMenuItem).HideDropDown()
         End Using
