@@ -231,6 +231,15 @@ Public Class SydeTraTests
             Vb6Host.TypeKeys(oInner, "ab")
             Assert.Equal("AB", oText.Text)
             Assert.Equal("A~B~", msLog)
+            ' The host cancels a key by setting KeyAscii to 0; a paste is upper-cased in place, with one Change.
+            AddHandler oText.KeyPress, Sub(ByRef iKeyAscii As Short)
+                                           If iKeyAscii = AscW("C") Then iKeyAscii = 0
+                                       End Sub
+            Vb6Host.TypeKeys(oInner, "c")
+            oInner.SelectedText = "cd"
+            Assert.Equal("ABCD", oText.Text)
+            Assert.Equal(4, oInner.SelectionStart)
+            Assert.Equal("A~B~C~", msLog)
             oText.UpperCase = False
             oText.Text = ""
             oText.IntegerOnly = True

@@ -102,7 +102,13 @@ Inherits System.Windows.Forms.UserControl
             End If
         End If
         ' Raised for every key, including ones marked Handled above.
-        RaiseEvent KeyPress(CShort(Asc(e.KeyChar)))
+        Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
+        RaiseEvent KeyPress(KeyAscii)
+        If KeyAscii = 0 Then
+            e.Handled = True
+        ElseIf KeyAscii <> CShort(Asc(e.KeyChar)) Then
+            e.KeyChar = Chr(KeyAscii)
+        End If
     End Sub
     Private Sub InteropUserControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, txtText.KeyDown
         Dim Shift As Integer
@@ -118,7 +124,13 @@ Inherits System.Windows.Forms.UserControl
     Private Sub InteropUserControl_Change() Handles txtText.TextChanged
         ' This catches text that never passes KeyPress, such as pastes or Text set by the host.
         ' The assignment can re-enter this handler, where the text is already uppercase.
-        If mbUpperCase Then txtText.Text = txtText.Text.ToUpper()
+        If mbUpperCase AndAlso Not String.Equals(txtText.Text, txtText.Text.ToUpper()) Then
+            Dim iStart As Integer = txtText.SelectionStart
+            Dim iLength As Integer = txtText.SelectionLength
+            txtText.Text = txtText.Text.ToUpper()
+            txtText.Select(iStart, iLength)
+            Exit Sub
+        End If
         RaiseEvent Change()
     End Sub
     ''' <summary>
