@@ -120,6 +120,12 @@ Public Class DoclineConverterTests
         Assert.Equal(3, oForm.Docline_obj.Request_Count)
         Assert.Equal(Docline_Converter.Process_Status.Success, oForm.Docline_obj.Status_Backup_Docline_Source)
         Assert.All(Directory.GetFiles(msScanner), Sub(sFile) Assert.Equal(3, XDocument.Load(sFile).Root.Elements("TABLE").Count()))
+
+        ' A request without an ISSN/ISBN cell converts too.
+        oForm.RTB_Input_File.Text = WorkFile("noissn.html", File.ReadAllText(msSample).Replace("<td class=""req-issns"">1234-5678</td>", ""))
+        Custom_Controls.Convert_2_XML()
+        Assert.Equal(3, oForm.Docline_obj.Request_Count)
+        Assert.Equal(Docline_Converter.Process_Status.Success, oForm.Docline_obj.Status_XML_Creation)
     End Sub
 
     <Fact>

@@ -183,7 +183,7 @@ Public Class Docline_Converter
 
                                     ' Set the requesting ID as the name of the table
                                     If Row(Element) = Lookup_Docline_Tag("reqnum") Then
-                                        Docline_Request_Table.TableName = Row(Output_Value)
+                                        Docline_Request_Table.TableName = Row(Output_Value).ToString
                                     End If
 
                                     ' Second cleanup after trimming: the listed tags and double
@@ -376,11 +376,6 @@ Public Class Docline_Converter
 
                                     ' Validate Conversion
                                     If Output_XML.GetElementsByTagName(Table_XML_Node).Count = Request_Count Then
-                                        ' GXO002 is the first GXO Success message, so
-                                        ' Status_XML_Creation becomes Success here. Later GXO
-                                        ' messages do not change it.
-                                        Message_Center(Message_Code.GXO002)           ' "Conversion of the Docline source file to the load Request XML format was successful!"
-
                                         If File_Docline_Output_XML_Output.Exists Then
                                             Message_Center(Message_Code.GXO008)
                                         End If
@@ -392,6 +387,10 @@ Public Class Docline_Converter
                                         File_Docline_Output_XML_Output.Refresh()
 
                                         If File_Docline_Output_XML_Output.Exists Then
+                                            ' GXO002 is the first GXO Success message, so
+                                            ' Status_XML_Creation becomes Success here. Later GXO
+                                            ' messages do not change it.
+                                            Message_Center(Message_Code.GXO002)           ' "Conversion of the Docline source file to the load Request XML format was successful!"
                                             Message_Center(Message_Code.GXO003)   ' "The load Request XML file was successfully created in ${absolute path of destination directory}"
                                         Else
                                             Message_Center(Message_Code.GXO004)   '"The load Request XML file was not successfully written to ${absolute path of destination directory}"
@@ -512,9 +511,9 @@ Public Class Docline_Converter
         Dim XML_Header_Value As String = Nothing
 
         If DR("Element") = Lookup_Docline_Tag("issns") Then
-            If Regex_Text_Validator(DR(Output_Value), ISSN_Regex) Then
+            If Regex_Text_Validator(DR(Output_Value).ToString, ISSN_Regex) Then
                 XML_Header_Value = "ISSN: "
-            ElseIf Regex_Text_Validator(DR(Output_Value), ISBN_Regex) Then
+            ElseIf Regex_Text_Validator(DR(Output_Value).ToString, ISBN_Regex) Then
                 XML_Header_Value = "ISBN: "
             Else
                 XML_Header_Value = "ISSN: "
@@ -832,19 +831,20 @@ Public Class Docline_Converter
         Try
             If IO.File.Exists(Docline_File_Path) Then
                 If Allowed_Mime_Types.Contains(GetMimeType(Docline_File_Path)) Then
-                    Dim Reader As New StreamReader(Docline_File_Path)
-                    Dim Docline_Marker As String = "Mark All As Receipted and Return To DOCLINE"
+                    Using Reader As New StreamReader(Docline_File_Path)
+                        Dim Docline_Marker As String = "Mark All As Receipted and Return To DOCLINE"
 
-                    ' Look for the Docline marker line by line
-                    While Reader.Peek() >= 0
-                        ' The marker must sit within one line; text split across two lines is not
-                        ' found.
-                        If Reader.ReadLine().Contains(Docline_Marker) Then
-                            Reader.Close()
-                            Is_Docline_File = True
-                            Exit While
-                        End If
-                    End While
+                        ' Look for the Docline marker line by line
+                        While Reader.Peek() >= 0
+                            ' The marker must sit within one line; text split across two lines is not
+                            ' found.
+                            If Reader.ReadLine().Contains(Docline_Marker) Then
+                                Reader.Close()
+                                Is_Docline_File = True
+                                Exit While
+                            End If
+                        End While
+                    End Using
                 Else
                     Is_Docline_File = False
                 End If
