@@ -174,13 +174,16 @@ Public Class Main
             Dim Driver_Path As String = Nothing
             If item.ToLower.Contains("sql") Then
                 Driver_Name = item.ToString
-                Driver_Path = REG_key.OpenSubKey(item).GetValue("Driver")
+                Using REG_subkey As RegistryKey = REG_key.OpenSubKey(item)
+                    Driver_Path = REG_subkey.GetValue("Driver")
+                End Using
             Else
                 Continue For
             End If
             'Leave Value of Cell blank since not all ODBC are 64Bits. 
             DT.Rows.Add(Driver_Name, Driver_Path, Nothing)
         Next
+        REG_key.Close()
 
         If Environment.Is64BitOperatingSystem Then
             Dim REG_KEY_64 As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\ODBC\ODBCINST.INI")
@@ -192,7 +195,9 @@ Public Class Main
                 Dim Driver_Path As String = Nothing
                 If item_64.ToLower.Contains("sql") Then
                     Driver_Name = item_64.ToString
-                    Driver_Path = REG_KEY_64.OpenSubKey(item_64).GetValue("Driver")
+                    Using REG_subkey_64 As RegistryKey = REG_KEY_64.OpenSubKey(item_64)
+                        Driver_Path = REG_subkey_64.GetValue("Driver")
+                    End Using
                 Else
                     Continue For
                 End If
@@ -205,6 +210,7 @@ Public Class Main
                     Continue For
                 End If
             Next
+            REG_KEY_64.Close()
 
             ' Rows still lacking a WOW6432 path have no 32-bit twin and are dropped here, so
             ' Select_ODBC_Driver never hands out an empty path for those hives.
@@ -281,6 +287,8 @@ Public Class Main
                 regDSN.SetValue(sDBNameKey, moDB.DBID)
                 regDSN.SetValue(sDSNDescriptionKey, moODBCDSN.Description)
                 regDSN.SetValue(sServerKey, moDB.DBServer)
+                regDSN.Close()
+                OdbcINIKeyValue.Close()
 
             Next
 
@@ -299,6 +307,7 @@ Public Class Main
             bReturn = True
         Catch ex As Exception
             bReturn = False
+            moLogger.WriteToLog(ex.Message, ex.StackTrace)
 
         End Try
         Return bReturn
