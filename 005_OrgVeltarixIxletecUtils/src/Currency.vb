@@ -57,7 +57,7 @@ Public NotInheritable Class CurrencyUtilities
     Dim voIsoCodes As IEnumerable(Of KeyValuePair(Of String, Currency)) = Nothing
     ' Keys and comparisons are all upper case, so the input is upper-cased once here. This is
     ' outside the Try, so a Nothing argument throws before any lookup.
-    Dim sToFind As String = vsCurrencyToFind.ToUpper()
+    Dim sToFind As String = vsCurrencyToFind.ToUpperInvariant()
 
     Try
       'If we have a direct match:
@@ -66,7 +66,7 @@ Public NotInheritable Class CurrencyUtilities
         Return sFound
       Else
         'Then try to find by currency
-        voIsoCodes = IsoCurrencyCodes.Where(Function(x) (x.Value.CurrencyName.ToUpper = sToFind))
+        voIsoCodes = IsoCurrencyCodes.Where(Function(x) (x.Value.CurrencyName.ToUpperInvariant = sToFind))
         ' Only a single match is accepted. Where is lazy, so Count and First each walk the table
         ' again.
         If voIsoCodes IsNot Nothing AndAlso voIsoCodes.Count = 1 Then
@@ -75,7 +75,7 @@ Public NotInheritable Class CurrencyUtilities
         Else
           voIsoCodes = Nothing
           'Finally, try by string walk.
-          voIsoCodes = IsoCurrencyCodes.Where(Function(x) (x.Value.CurrencyName.ToUpper.Contains(sToFind)))
+          voIsoCodes = IsoCurrencyCodes.Where(Function(x) (x.Value.CurrencyName.ToUpperInvariant.Contains(sToFind)))
           'If there's more than one found, we need to be more specific; otherwise, it was successful.
           If voIsoCodes IsNot Nothing AndAlso voIsoCodes.Count = 1 Then
             sFound = voIsoCodes.First.Key
