@@ -98,6 +98,12 @@ Public Class DatabaseJobsTests
             Assert.True(SupplierDataRetrieval.GetSupplierMessagingData(oServer.Settings(), "VELTARIX", oReq, oSupp, sMsg))
             Assert.Equal({"M", "STD", Nothing, Nothing}, {oSupp.MessagingMethod, oSupp.SupplierService, oSupp.MessagingAddress, oSupp.ISOServiceLevel})
             Assert.Equal(99D, oSupp.MaxCost.Value)
+
+            ' No send method in either table: no method and no address.
+            oServer.Execute("INSERT INTO ID_SUPPLIER (SUPPLIER_CODE, REQ_FORMAT) VALUES ('NOMETHOD', 'ISO')")
+            oSupp = New IxletecData.STSupplierGeneralData()
+            Assert.True(SupplierDataRetrieval.GetSupplierMessagingData(oServer.Settings(), "NOMETHOD", oReq, oSupp, sMsg))
+            Assert.Equal({Nothing, "ISO", Nothing}, {oSupp.MessagingMethod, oSupp.MessagingFormat, oSupp.MessagingAddress})
         End Using
     End Sub
 

@@ -71,7 +71,7 @@ Namespace Global.Org.Veltarix.Ixletec.Data.Supplier
                             ' function still returns True.
                             If DR.Read() Then
                                 voSupplierMessagingInfo.SupplierCode = vsSupplierCode
-                                voSupplierMessagingInfo.MessagingMethod = DR("REQ_METHOD")
+                                voSupplierMessagingInfo.MessagingMethod = IIf(Not IsDBNull(DR("REQ_METHOD")), DR("REQ_METHOD"), Nothing)
 
                                 ' IIf evaluates both branches. That is harmless here because both
                                 ' are plain reads of the same column.
