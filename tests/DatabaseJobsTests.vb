@@ -23,6 +23,9 @@ Public Class DatabaseJobsTests
             ' The long form adds the "." after a schema name itself.
             Assert.True(DatabaseConnectionManager.EstablishDBConnection(oSettings.DBServer, oSettings.DBName, oSettings.DBUserName, oSettings.DBUserPass, False, "dbo", oConn, sMsg))
             oConn.Close()
+            ' No schema name at all leaves the table name unqualified.
+            Assert.True(DatabaseConnectionManager.EstablishDBConnection(oSettings.DBServer, oSettings.DBName, oSettings.DBUserName, oSettings.DBUserPass, False, Nothing, oConn, sMsg))
+            oConn.Close()
 
             Assert.False(DatabaseConnectionManager.EstablishDBConnection(New DatabaseConnectionSettings(), oConn, sMsg))
             Assert.Null(oConn)

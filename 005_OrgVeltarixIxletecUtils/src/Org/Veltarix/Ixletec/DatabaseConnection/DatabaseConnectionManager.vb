@@ -96,14 +96,14 @@ Public NotInheritable Class DatabaseConnectionManager
                 voConn.Open()
 
                 'We need to add the DB Path into the SQL command
-                If Not String.IsNullOrWhiteSpace(vsDBPath) And Not vsDBPath.EndsWith(".") Then
+                If Not String.IsNullOrWhiteSpace(vsDBPath) AndAlso Not vsDBPath.EndsWith(".") Then
                     ' For example, "dbo" becomes "dbo.", giving "dbo.ID_APPLICATION". A blank
                     ' schema leaves the table name unqualified.
                     vsDBPath &= "."
                 End If
 
                 'Only plain identifier characters are allowed in the schema path
-                If Not Regex.IsMatch(vsDBPath, "^[A-Za-z0-9_.\[\]]*$") Then
+                If Not Regex.IsMatch(If(vsDBPath, ""), "^[A-Za-z0-9_.\[\]]*$") Then
                     ' The schema text goes into the SQL without parameters, so only letters,
                     ' digits, '_', '.', '[' and ']' may pass. An empty value matches.
                     Throw New ArgumentException("Invalid database schema name")
@@ -144,6 +144,9 @@ Public NotInheritable Class DatabaseConnectionManager
             sMsgErr = "EstablishDBConnection - Error trying to open the Database connection." & vbCrLf &
                       "PLEASE VERIFY THE DATABASE SETTINGS FOR THE CURRENT INSTANCE." & vbCrLf &
                       "ERROR DETAILS: " & ex.Message
+            If voConn IsNot Nothing Then
+                voConn.Dispose()
+            End If
             voConn = Nothing
             bReturn = False
         End Try
