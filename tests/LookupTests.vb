@@ -68,4 +68,17 @@ Public Class LookupTests
         Assert.Null(oCurrency)
     End Sub
 
+    <Fact>
+    Public Sub CodesWithAnIAreFoundUnderATurkishCulture()
+        Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("tr-TR")
+        Try
+            Assert.Equal("INR", CurrencyUtilities.FindCurrencyCode("inr"))
+            Assert.Equal("IT", CountryUtilities.FindCountryCode("ita"))
+            Assert.Equal("US-WI", CountryUtilities.FindRegionCode("wi", "US"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oCulture
+        End Try
+    End Sub
+
 End Class

@@ -279,7 +279,7 @@ Public NotInheritable Class CountryUtilities
     ' ToUpper runs before the Try, so a Nothing argument throws a NullReferenceException straight
     ' to the caller. The alpha-3 and name searches use this upper-cased copy. The key test uses
     ' the argument exactly as passed.
-    Dim sCountry As String = vsCountryToFind.ToUpper()
+    Dim sCountry As String = vsCountryToFind.ToUpperInvariant()
     Dim oFoundRecs As IEnumerable(Of KeyValuePair(Of String, Country)) = Nothing
 
     Try
@@ -292,7 +292,7 @@ Public NotInheritable Class CountryUtilities
         sResult = vsCountryToFind  'it is an Iso2 code
       Else
         'Not an iso2 code, so try to see if it's an Iso Alpha 3 code
-        oFoundRecs = IsoCountryCodes.Where(Function(kvp) kvp.Value.IsoAlpha3Code.ToUpper = sCountry)
+        oFoundRecs = IsoCountryCodes.Where(Function(kvp) kvp.Value.IsoAlpha3Code.ToUpperInvariant = sCountry)
         ' Exactly one match is required. No match, or more than one, falls through to the next
         ' kind of search instead of picking one.
         If oFoundRecs IsNot Nothing AndAlso oFoundRecs.Count = 1 Then
@@ -301,17 +301,17 @@ Public NotInheritable Class CountryUtilities
 
         'Not an iso Alpha code, so try to see if its a country name
         oFoundRecs = Nothing
-        ' Names are compared after a culture-sensitive ToUpper and must match the whole stored
+        ' Names are compared after an invariant ToUpper and must match the whole stored
         ' name, including a leading "the" or a trailing "(the)". "Bahamas" fails here and is found
         ' through the aliases instead.
-        oFoundRecs = IsoCountryCodes.Where(Function(kvp) kvp.Value.CountryName.ToUpper = sCountry)
+        oFoundRecs = IsoCountryCodes.Where(Function(kvp) kvp.Value.CountryName.ToUpperInvariant = sCountry)
         If oFoundRecs IsNot Nothing AndAlso oFoundRecs.Count = 1 Then
           Return oFoundRecs.First().Key
         End If
 
         'Not a country name, so try to see if it matches an alias
         oFoundRecs = Nothing
-        ' Aliases use an ordinal case-insensitive compare, unlike the culture-sensitive ToUpper
+        ' Aliases use an ordinal case-insensitive compare, unlike the invariant ToUpper
         ' used for names. Entries whose Aliases is Nothing are skipped. A name match above always
         ' wins over an alias match here.
         oFoundRecs = IsoCountryCodes.Where(Function(kvp) (kvp.Value.Aliases IsNot Nothing AndAlso kvp.Value.Aliases.Contains(sCountry, StringComparer.OrdinalIgnoreCase)))
@@ -364,7 +364,7 @@ Public NotInheritable Class CountryUtilities
   Public Shared Function FindRegionCode(ByVal vsRegionName As String, ByVal vsCountryCode As String) As String
     Dim sResult As String = ""
     ' A Nothing region name throws here, before the Try.
-    Dim sRegionName As String = vsRegionName.ToUpper()
+    Dim sRegionName As String = vsRegionName.ToUpperInvariant()
     Dim oCountry As Country = Nothing
     Dim oFoundRecs As IEnumerable(Of KeyValuePair(Of String, Region)) = Nothing
 
@@ -381,7 +381,7 @@ Public NotInheritable Class CountryUtilities
             Return vsRegionName
           Else
             'No, the vsRegionName is not an Iso Regioncode.  See if the region name matches an IsoRegionCode, or a topymic
-            oFoundRecs = oCountry.IsoRegions.Where(Function(kvp) kvp.Value.IsoRegionCode.ToUpper() = sRegionName)
+            oFoundRecs = oCountry.IsoRegions.Where(Function(kvp) kvp.Value.IsoRegionCode.ToUpperInvariant() = sRegionName)
             ' The value's IsoRegionCode is what gets compared, but the dictionary key is what gets
             ' returned. Callers therefore always get back something IsoRegions can be indexed
             ' with.
@@ -390,7 +390,7 @@ Public NotInheritable Class CountryUtilities
             End If
 
             'Not an Iso Regioncode or toponymic regionname?  See if it matches a toponym
-            oFoundRecs = oCountry.IsoRegions.Where(Function(kvp) kvp.Value.RegionName.ToUpper = sRegionName)
+            oFoundRecs = oCountry.IsoRegions.Where(Function(kvp) kvp.Value.RegionName.ToUpperInvariant = sRegionName)
             ' Region names must match in full after ToUpper. Two regions with the same name in one
             ' country give no result.
             If oFoundRecs IsNot Nothing AndAlso oFoundRecs.Count = 1 Then

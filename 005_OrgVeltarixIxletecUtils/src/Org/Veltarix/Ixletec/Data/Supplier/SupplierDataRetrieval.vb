@@ -170,7 +170,7 @@ Namespace Global.Org.Veltarix.Ixletec.Data.Supplier
 
                         ' Only supplier code "VELTARIX" (any case) has a per-request maximum cost,
                         ' kept in ID_ISO_VELTARIX.
-                        If vsSupplierCode.ToUpper() = "VELTARIX" Then
+                        If vsSupplierCode.ToUpperInvariant() = "VELTARIX" Then
                             sSQL = "SELECT VELTARIX_MAX_COST FROM " & sDBSchemaName & "ID_ISO_VELTARIX WHERE REQUEST_NUMBER = @reqNum "
                             Using oReqApprInfoCmd As SqlCommand = New SqlCommand(sSQL, voConnection)
                                 oReqApprInfoCmd.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
