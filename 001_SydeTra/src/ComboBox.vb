@@ -317,12 +317,12 @@ Public Class ComboBox
         'WM_SETFOCUS = 7
         'WM_PARENTNOTIFY = 528 (parent's view)
         'WM_DESTROY = 2
-        If m.Msg = 7 Then
+        If m.Msg = WM_SETFOCUS Then
             OnEnter(New EventArgs())
-        ElseIf m.Msg = 528 Then
+        ElseIf m.Msg = WM_PARENTNOTIFY Then
             ' Only these two child-notification codes count. Enter is raised only when focus is
             ' not already inside, so clicks between children do not raise it again.
-            If m.WParam.ToInt32 = 513 OrElse m.WParam.ToInt32 = 516 Then
+            If m.WParam.ToInt32 = WM_LBUTTONDOWN OrElse m.WParam.ToInt32 = WM_RBUTTONDOWN Then
                 ' filter out garbage events caused by the fact inner controls (like the TextBox) get focus but don't send the
                 ' WM_SETFOCUS or the WM_KILLFOCUS
                 If Not Me.ContainsFocus Then

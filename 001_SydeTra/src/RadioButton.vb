@@ -171,14 +171,14 @@ Partial Public Class RadioButton
         ' receive a .net focus event, so the focus messages are turned into
         ' an OnEnter call here.
         Select Case m.Msg
-            Case 7 ' Got focus message
+            Case ActiveXControlHelpers.WM_SETFOCUS ' Got focus message
                 ' Generate a .net OnEnter event
                 Call OnEnter(New System.EventArgs)
             ' Only wParam values 513 and 516 are acted on here; every other value falls through
             ' unchanged.
-            Case 528
+            Case ActiveXControlHelpers.WM_PARENTNOTIFY
                 Select Case m.WParam.ToInt32
-                    Case 513, 516
+                    Case ActiveXControlHelpers.WM_LBUTTONDOWN, ActiveXControlHelpers.WM_RBUTTONDOWN
                         ' 513 is a left-mouse button click, 516 a right-mouse button click
                         ' Raise the focus event only if the control does not
                         ' already contain the focus

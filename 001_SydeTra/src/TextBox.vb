@@ -381,9 +381,9 @@ Inherits System.Windows.Forms.UserControl
     Protected Overrides Sub WndProc(ByRef m As Message)
         ' Win32 WM_SETFOCUS. Raise Enter when focus arrives through the host rather than through
         ' WinForms.
-        If m.Msg = &H7 Then
+        If m.Msg = ActiveXControlHelpers.WM_SETFOCUS Then
             Me.OnEnter(New System.EventArgs())
-        ElseIf m.Msg = &H210 AndAlso (m.WParam.ToInt32() = &H201 OrElse m.WParam.ToInt32() = &H204) Then
+        ElseIf m.Msg = ActiveXControlHelpers.WM_PARENTNOTIFY AndAlso (m.WParam.ToInt32() = ActiveXControlHelpers.WM_LBUTTONDOWN OrElse m.WParam.ToInt32() = ActiveXControlHelpers.WM_RBUTTONDOWN) Then
             If Me.ContainsFocus Then
                 ' Don't invoke OnEnter()
             Else
