@@ -138,8 +138,7 @@ Partial Public Class Button
         Get
             ' The copy is always expressed in points with character set 0, whatever unit the
             ' current font uses, before conversion for the host.
-            Dim fnt As New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, System.Drawing.GraphicsUnit.Point, CByte(0))
-            Return ActiveXControlHelpers.GetIFontDispFromFont(fnt)
+            Return ActiveXControlHelpers.GetIFontDispFromFont(New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, System.Drawing.GraphicsUnit.Point, CByte(0)))
         End Get
         Set(ByVal value As stdole.IFontDisp)
             ' The inner button follows this font only while it has no font of its own, so after

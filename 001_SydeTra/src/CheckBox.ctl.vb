@@ -174,8 +174,7 @@ Partial Public Class CheckBox
         Get
             ' The copy is always in points with character set 0, whatever unit the current font
             ' uses.
-            Dim fnt As New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, System.Drawing.GraphicsUnit.Point, CByte(0))
-            Return ActiveXControlHelpers.GetIFontDispFromFont(fnt)
+            Return ActiveXControlHelpers.GetIFontDispFromFont(New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, System.Drawing.GraphicsUnit.Point, CByte(0)))
         End Get
         Set(ByVal value As stdole.IFontDisp)
             MyBase.Font = ActiveXControlHelpers.GetFontFromIFontDisp(value)

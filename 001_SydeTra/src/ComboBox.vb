@@ -93,11 +93,9 @@ Public Class ComboBox
     <CLSCompliant(False)> _
     Public Overloads Property Font() As stdole.IFontDisp
         Get
-            Dim result As stdole.IFontDisp
             ' Copies the base font's name, size and style into a new point-based Font before
             ' converting it for COM.
-            result = ActiveXControlHelpers.GetIFontDispFromFont(New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, GraphicsUnit.Point, 0))
-            Return result
+            Return ActiveXControlHelpers.GetIFontDispFromFont(New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, GraphicsUnit.Point, 0))
         End Get
 
         Set(ByVal value As stdole.IFontDisp)
@@ -133,7 +131,7 @@ Public Class ComboBox
             Return ActiveXControlHelpers.GetOleColorFromColor(MyBase.ForeColor)
         End Get
         Set(ByVal Value As Integer)
-            'Convert Color to OLE_COLOR and assign the value'
+            'Convert OLE_COLOR to Color and assign the value'
             MyBase.ForeColor = ActiveXControlHelpers.GetColorFromOleColor(Value)
         End Set
     End Property
@@ -143,7 +141,7 @@ Public Class ComboBox
             Return ActiveXControlHelpers.GetOleColorFromColor(MyBase.BackColor)
         End Get
         Set(ByVal Value As Integer)
-            'Convert Color to OLE_COLOR and assign the value'
+            'Convert OLE_COLOR to Color and assign the value'
             MyBase.BackColor = ActiveXControlHelpers.GetColorFromOleColor(Value)
         End Set
     End Property

@@ -188,8 +188,7 @@ Inherits System.Windows.Forms.UserControl
     Public Shadows Property Font() As stdole.IFontDisp
         Get
             ' The copy always uses point units and GDI character set 0.
-            Dim fntFont As New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, GraphicsUnit.Point, 0)
-            Return ActiveXControlHelpers.GetIFontDispFromFont(fntFont)
+            Return ActiveXControlHelpers.GetIFontDispFromFont(New System.Drawing.Font(MyBase.Font.Name, MyBase.Font.Size, MyBase.Font.Style, GraphicsUnit.Point, 0))
         End Get
         Set(ByVal Value As stdole.IFontDisp)
             ' txtText sets no font of its own, so it takes the control's font.
