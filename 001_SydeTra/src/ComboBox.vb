@@ -187,13 +187,13 @@ Public Class ComboBox
     ''' <summary>
     ''' Holds the index returned by the last AddItem. Clear does not reset it.
     ''' </summary>
-    Dim msNewIndex As Integer = 0
+    Dim miNewIndex As Integer = 0
     Public Property NewIndex() As Integer
         Get
-            Return msNewIndex
+            Return miNewIndex
         End Get
         Set(ByVal Value As Integer)
-            msNewIndex = Value
+            miNewIndex = Value
         End Set
     End Property
 
@@ -382,7 +382,7 @@ Public Class ComboBox
     Public Sub AddItem(ByVal vsItem As String)
         ' Add returns the item's position; with Sorted on, that is its sorted slot. For example,
         ' adding "B" to {"A","C"} gives 1.
-        msNewIndex = cmbCombo.Items.Add(vsItem)
+        miNewIndex = cmbCombo.Items.Add(vsItem)
     End Sub
 
 
