@@ -304,7 +304,6 @@ Public Class Docline_Converter
 
                 ' check if output directory exists
                 If Folder_Docline_XML_Output.Exists Then
-                    ' Iterate through each table object in each table in the dataset
                     If Status_Docline_Parse = Process_Status.Success Then
 
                         ' With no tables, nothing is written and no GXO message is raised.
@@ -331,6 +330,7 @@ Public Class Docline_Converter
                                     ' Create the root element
                                     xtwMyXMLData.WriteStartElement(Body_XML_Node)
 
+                                    ' Iterate through each table object in each table in the dataset
                                     For Each dt As DataTable In DS_Docline_Requests.Tables
 
                                         ' Create each Request as Table element
@@ -451,7 +451,7 @@ Public Class Docline_Converter
                         Message_Center(Message_Code.BDS003)    ' "The Docline source file already exists. The file has been overwritten."
                         File_Docline_Source.CopyTo(File_Docline_Backup_Source.FullName, True)
                     End If
-                    ' Refresh output file information object
+                    ' Refresh backup file information object
                     File_Docline_Backup_Source.Refresh()
 
                     ' Validate Docline Source file has been copied into backup folder
@@ -748,9 +748,7 @@ Public Class Docline_Converter
     ''' Regex.IsMatch is not anchored: it is true if the pattern matches any part of Text_Element.
     ''' </summary>
     Private Function Regex_Text_Validator(ByVal Text_Element As String, ByVal Expression As String) As Boolean
-        Dim Is_Valid As Boolean = Text.RegularExpressions.Regex.IsMatch(Text_Element, Expression)
-
-        Return Is_Valid
+        Return Text.RegularExpressions.Regex.IsMatch(Text_Element, Expression)
     End Function
 
     ''' <summary>
@@ -1080,7 +1078,7 @@ Public Class Docline_Converter
                 Dim log_file_name As String = My.Application.Info.AssemblyName & ".log"
                 ' FullName keeps the folder path's trailing "\", giving e.g. "...\Logs\App.log".
                 ' Without it, the file name would be joined onto the folder name.
-                Dim logDirectory As String = Folder_Docline_Converter_Log.FullName & log_file_name
+                Dim logFilePath As String = Folder_Docline_Converter_Log.FullName & log_file_name
 
 
                 If Folder_Docline_Converter_Log.Exists = False Then
@@ -1098,10 +1096,10 @@ Public Class Docline_Converter
                         Dim sw As StreamWriter
 
                         ' Create a file to write to if the file does not exist. 
-                        If Not IO.File.Exists(logDirectory) Then
-                            sw = IO.File.CreateText(logDirectory)
+                        If Not IO.File.Exists(logFilePath) Then
+                            sw = IO.File.CreateText(logFilePath)
                         Else
-                            sw = IO.File.AppendText(logDirectory)
+                            sw = IO.File.AppendText(logFilePath)
                         End If
 
                         ' The extra NewLine leaves a blank line between entries.
