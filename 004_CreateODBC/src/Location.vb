@@ -324,7 +324,7 @@ Public Class Location
 
 		' Processes the Windows menu items
 
-		Dim frmEach As MenuItem
+		Dim miEach As MenuItem
 		Dim miCurrent As MenuItem = sender
 
 		' Every handler dispatches on item Text, so each caption must stay unique within its
@@ -335,8 +335,8 @@ Public Class Location
 			Case mcsWinWindow	' Window menu
 				' Refreshes Center, Fill and Corner each time the Window menu opens, so their
 				' state follows the form's current position and size.
-				For Each frmEach In miCurrent.MenuItems
-					ProcessMenuItem(frmEach)
+				For Each miEach In miCurrent.MenuItems
+					ProcessMenuItem(miEach)
 				Next
 		End Select
 
@@ -395,9 +395,7 @@ Public Class Location
 
 	Private Sub ProcessMenuItem(ByVal m As MenuItem)
 
-		Dim miCurrent As MenuItem = m
-
-		With miCurrent
+		With m
 			Select Case .Text
 				Case mcsWinCenter
 					' A minimized form matches neither branch, so Enabled keeps whatever it was

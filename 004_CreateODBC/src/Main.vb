@@ -36,7 +36,7 @@ Public Class Main
         ODBC_SYS_DSN = &H4
     End Enum
     Private Declare Function SQLConfigDataSource Lib "ODBCCP32.DLL" (ByVal hwndParent As Integer, _
-                                                                    ByVal ByValfRequest As Integer, _
+                                                                    ByVal fRequest As Integer, _
                                                                     <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszDriver As String, _
                                                                     <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpszAttributes As String) As Integer
     Private Declare Function SQLInstallerError Lib "ODBCCP32.DLL" (ByVal iError As Integer, _
@@ -173,7 +173,7 @@ Public Class Main
             Dim Driver_Name As String = Nothing
             Dim Driver_Path As String = Nothing
             If item.ToLower.Contains("sql") Then
-                Driver_Name = item.ToString
+                Driver_Name = item
                 Using REG_subkey As RegistryKey = REG_key.OpenSubKey(item)
                     Driver_Path = REG_subkey.GetValue("Driver")
                 End Using
@@ -194,7 +194,7 @@ Public Class Main
                 Dim Driver_Name As String = Nothing
                 Dim Driver_Path As String = Nothing
                 If item_64.ToLower.Contains("sql") Then
-                    Driver_Name = item_64.ToString
+                    Driver_Name = item_64
                     Using REG_subkey_64 As RegistryKey = REG_KEY_64.OpenSubKey(item_64)
                         Driver_Path = REG_subkey_64.GetValue("Driver")
                     End Using
@@ -215,9 +215,6 @@ Public Class Main
             ' Rows still lacking a WOW6432 path have no 32-bit twin and are dropped here, so
             ' Select_ODBC_Driver never hands out an empty path for those hives.
             Dim rows_extract() As DataRow = Nothing
-            ' Debug.Print is conditional on the DEBUG symbol, so this call to the form's own
-            ' CreateODBCDSN, and the registry writes it makes, only runs in debug builds. The DSN
-            ' object's CreateODBCDSN below runs in every build.
             rows_extract = DT.Select("WOW6432_Driver_Path is null")
 
             ' ToList copies the matches first, so removing rows does not change the collection
@@ -257,15 +254,15 @@ Public Class Main
 
         Try
 
-            Dim regCurrentUser_Odbc_ini As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI")
-            Dim regLocalMachine_Odbc_ini As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI")
-            regOdbcList.Add(regCurrentUser_Odbc_ini)
+            Dim regLocalMachine_Odbc_ini As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI")
+            Dim regCurrentUser_Odbc_ini As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI")
             regOdbcList.Add(regLocalMachine_Odbc_ini)
+            regOdbcList.Add(regCurrentUser_Odbc_ini)
 
-            Dim regCurrentUser_Dsn_List As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\Odbc Data Sources")
-            Dim regLocalMachine_Dsn_List As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\Odbc Data Sources")
-            regDsnList.Add(regCurrentUser_Dsn_List)
+            Dim regLocalMachine_Dsn_List As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\Odbc Data Sources")
+            Dim regCurrentUser_Dsn_List As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ODBC\ODBC.INI\Odbc Data Sources")
             regDsnList.Add(regLocalMachine_Dsn_List)
+            regDsnList.Add(regCurrentUser_Dsn_List)
 
             If System.Environment.Is64BitOperatingSystem Then
                 Dim regLocalMachine_Wow6432Node As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\WOW6432Node\ODBC\ODBC.INI")
