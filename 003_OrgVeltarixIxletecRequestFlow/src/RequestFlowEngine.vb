@@ -367,7 +367,7 @@ Public Class RequestFlowEngine
     Public ReadOnly Property QueueRecord As Integer
         Get
             If QueueRecords.Count > 0 Then
-                Return CInt(QueueRecords.Peek.RecordNumber)
+                Return QueueRecords.Peek.RecordNumber
             Else
                 Return 0
             End If
@@ -560,7 +560,7 @@ Public Class RequestFlowEngine
     ''' </summary>
     ''' <returns>A boolean value that indicates whether the request was successfully moved to the next event or not.</returns>
     ''' <remarks>The request must be checked out, otherwise it is checked out during the function calls.
-    ''' Use msErrorDesc to get the exception details, if this function throws an exception and/or returns a false result.
+    ''' Use LastErrorMessage to get the exception details, if this function throws an exception and/or returns a false result.
     ''' </remarks>
     Public Function MoveToNextEvent(Optional ByVal bMoveToNext As Boolean = True) As Boolean
         'Connections and Transaction management variables
@@ -834,8 +834,7 @@ Public Class RequestFlowEngine
 
                                 If oNextEvent.EventType = 1 Then
                                     If Not String.IsNullOrWhiteSpace(msAppTimeZoneId) Then
-                                        Dim tz As TimeZoneInfo = TimeZoneInfo.FindSystemTimeZoneById(msAppTimeZoneId)
-                                        dNow = TimeZoneInfo.ConvertTime(Now(), tz)
+                                        dNow = TimeZoneInfo.ConvertTime(Now(), TimeZoneInfo.FindSystemTimeZoneById(msAppTimeZoneId))
                                     Else
                                         dNow = Now()
                                     End If
@@ -1104,8 +1103,7 @@ Public Class RequestFlowEngine
                         & "DATE_UPDATE = @nowDate WHERE REQUEST_NUMBER = @reqNum AND EVENT_ID = @eventId AND QUEUE_TYPE = @queueType "
 
                     If Not String.IsNullOrWhiteSpace(msAppTimeZoneId) Then
-                        Dim tzi As TimeZoneInfo = TimeZoneInfo.FindSystemTimeZoneById(msAppTimeZoneId)
-                        dNow = TimeZoneInfo.ConvertTime(DateAndTime.Now, tzi)
+                        dNow = TimeZoneInfo.ConvertTime(DateAndTime.Now, TimeZoneInfo.FindSystemTimeZoneById(msAppTimeZoneId))
                     Else
                         dNow = DateAndTime.Now()
                     End If
@@ -1400,8 +1398,8 @@ Public Class RequestFlowEngine
                         'UPDATE THE CHECKOUT_USERID IN ID_QUEUE FOR THIS REQUEST (Current User has CHECKED OUT this request) SO WE CAN UNCHECK-OUT
                         sSql = "UPDATE " & sDBSchema & "ID_QUEUE SET CHECKOUT_USERID= NULL WHERE REQUEST_NUMBER = @reqNum " _
                             & "AND EVENT_ID = @eventId AND QUEUE_TYPE = @queueType "
-                        Using oCmdCheckOut As New SqlCommand(sSql, oDBConnection)
-                            With oCmdCheckOut
+                        Using oCmdCheckIn As New SqlCommand(sSql, oDBConnection)
+                            With oCmdCheckIn
                                 .Parameters.Add("@reqNum", SqlDbType.NChar, 12)
                                 .Parameters.Add("@eventId", SqlDbType.Int)
                                 .Parameters.Add("@queueType", SqlDbType.NChar)
@@ -1981,10 +1979,10 @@ Public Class RequestFlowEngine
                 Try
                     sSql = "SELECT TIMEZONE FROM " & sDBSchema & "ID_SUPPLIER S INNER JOIN " & sDBSchema & "ID_DELIVERY D   " _
                                & " ON S.SUPPLIER_CODE = D.SUPPLIER_CODE_1 WHERE D.REQUEST_NUMBER = @reqNum "
-                    Using oCmdGetLibData As New SqlCommand(sSql, oDBConnection)
-                        oCmdGetLibData.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
-                        oCmdGetLibData.Parameters("@reqNum").Value = msRequestNumber
-                        oDBReader = oCmdGetLibData.ExecuteReader()
+                    Using oCmdGetSupplierTimezone As New SqlCommand(sSql, oDBConnection)
+                        oCmdGetSupplierTimezone.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
+                        oCmdGetSupplierTimezone.Parameters("@reqNum").Value = msRequestNumber
+                        oDBReader = oCmdGetSupplierTimezone.ExecuteReader()
                         If oDBReader.Read Then sTimeZoneId = oDBReader("TIMEZONE").ToString
                         oDBReader.Close()
                     End Using
@@ -2020,8 +2018,8 @@ Public Class RequestFlowEngine
                 Try
                     'Validate Request Flow process is active (In the Default EventId = 0, check if the value of the field EVENT_TYPE = 1
                     sSql = "SELECT EVENT_TYPE FROM " & sDBSchema & "ID_EVENT WHERE EVENT_ID = 0"
-                    Using oCmdValidEventId As New SqlCommand(sSql, oDBConnection)
-                        oDBReader = oCmdValidEventId.ExecuteReader()
+                    Using oCmdFlowActive As New SqlCommand(sSql, oDBConnection)
+                        oDBReader = oCmdFlowActive.ExecuteReader()
                         If oDBReader.Read Then
                             bIsActive = IIf(oDBReader("EVENT_TYPE") = 1, True, False)
                         End If
@@ -2061,10 +2059,10 @@ Public Class RequestFlowEngine
                     'Validate the Process Id exists in ID_PROCESS
                     sSql = "SELECT PROCESS_ID FROM " & sDBSchema & "ID_PROCESS WHERE PROCESS_ID = @processId "
 
-                    Using oCmdValidEventId As New SqlCommand(sSql, oDBConnection)
-                        oCmdValidEventId.Parameters.Add("@processId", SqlDbType.Int)
-                        oCmdValidEventId.Parameters("@processId").Value = viProcessId
-                        oDBReader = oCmdValidEventId.ExecuteReader()
+                    Using oCmdValidProcessId As New SqlCommand(sSql, oDBConnection)
+                        oCmdValidProcessId.Parameters.Add("@processId", SqlDbType.Int)
+                        oCmdValidProcessId.Parameters("@processId").Value = viProcessId
+                        oDBReader = oCmdValidProcessId.ExecuteReader()
                         If oDBReader.Read Then bIsValidProcessId = True
                         oDBReader.Close()
                     End Using
@@ -2085,7 +2083,7 @@ Public Class RequestFlowEngine
 
     ''' <summary>Check if the specified Event Id exists in the ID_EVENT table</summary>
     ''' <param name="viEventId">Integer value representing the event id from the ID_EVENT</param>
-    ''' <returns>Boolean value indicating whether the current process exists (in ID_EVENT) or not.</returns>
+    ''' <returns>Boolean value indicating whether the event exists (in ID_EVENT) or not.</returns>
     Private Function IsValidEventId(ByVal viEventId As Integer) As Boolean
         Dim oDBConnection As SqlConnection = Nothing
         Dim oDBReader As SqlDataReader
