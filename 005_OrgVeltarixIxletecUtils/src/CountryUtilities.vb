@@ -377,10 +377,10 @@ Public NotInheritable Class CountryUtilities
           'The country was found. Since some countries don't have ISO prescribed regions, see if the region dictionary is nothing
           'Country is in dictionary. Is the vsRegionName an Iso Region Code?
           If oCountry.IsoRegions.ContainsKey(vsRegionName) Then
-            'Yes, oRegion is the Iso Region Code.
+            'Yes, vsRegionName is the Iso Region Code.
             Return vsRegionName
           Else
-            'No, the vsRegionName is not an Iso Regioncode.  See if the region name matches an IsoRegionCode, or a topymic
+            'No, the vsRegionName is not an Iso Regioncode.  See if the region name matches an IsoRegionCode
             oFoundRecs = oCountry.IsoRegions.Where(Function(kvp) kvp.Value.IsoRegionCode.ToUpperInvariant() = sRegionName)
             ' The value's IsoRegionCode is what gets compared, but the dictionary key is what gets
             ' returned. Callers therefore always get back something IsoRegions can be indexed

@@ -205,14 +205,12 @@ Namespace Global.Org.Veltarix.Ixletec.AuditNotes
 
                     Try
                         Dim dLocalNow As DateTime
-                        Dim oTimezoneInfo As TimeZoneInfo
 
                         ' Getting the timestamp for the insertion in the application's time zone
                         If Not String.IsNullOrWhiteSpace(AppTimezoneID) Then
                             ' An unknown id throws TimeZoneNotFoundException; it reaches the outer
                             ' Catch after the Finally has closed the connection.
-                            oTimezoneInfo = TimeZoneInfo.FindSystemTimeZoneById(AppTimezoneID)
-                            dLocalNow = TimeZoneInfo.ConvertTime(Now, oTimezoneInfo)
+                            dLocalNow = TimeZoneInfo.ConvertTime(Now, TimeZoneInfo.FindSystemTimeZoneById(AppTimezoneID))
                         Else
                             ' With no time zone configured, the server's local clock is used.
                             dLocalNow = Now

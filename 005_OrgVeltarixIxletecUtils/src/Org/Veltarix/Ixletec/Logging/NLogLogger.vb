@@ -165,7 +165,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
 #Region "Functions"
 
         ''' <summary>
-        ''' Read the config info from the .config file. It reuses the LogsPath and LogName to find the config path and filename
+        ''' Read the config info from the .config file named by vsConfigFile
         ''' </summary>
         ''' <param name="vsConfigFile">File with path for NLog config file</param>
         ''' <remarks></remarks>

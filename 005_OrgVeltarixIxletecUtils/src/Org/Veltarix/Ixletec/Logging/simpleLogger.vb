@@ -99,7 +99,6 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
             Const cFunctionName As String = "WriteToAppLog"
 
             Dim oSB As New StringBuilder
-            Dim oBinData() As Byte
             Dim oAlias As AliasAccount = Nothing
 
             Dim sErrMsg As String = ""
@@ -153,8 +152,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
 
                                         ' Encoding.Default is the system ANSI code page on .NET
                                         ' Framework, so characters outside it are replaced.
-                                        oBinData = System.Text.Encoding.Default.GetBytes(oSB.ToString())
-                                        owLogFileWriter.Write(oBinData)
+                                        owLogFileWriter.Write(System.Text.Encoding.Default.GetBytes(oSB.ToString()))
 
                                         owLogFileWriter.Close()
                                     End Using
@@ -196,7 +194,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                         Catch ex As Exception
                             'Error trying to access the Log directory or error writing into the Log file --> We should write the main entry error into the Windows Log file (catch all exception for this error)
 
-                            If WriteToWindowsLog("Error trying to access the Logs directory or writing into the application Log file" & vbNewLine & ex.Message.ToString(), EventLogEntryType.Error) Then
+                            If WriteToWindowsLog("Error trying to access the Logs directory or writing into the application Log file" & vbNewLine & ex.Message, EventLogEntryType.Error) Then
                                 'Success in writing into the Windows Log file --> try to write the requested msg into the Window Log file
                                 WriteToWindowsLog(vsAppMsg, voEventType)
 
