@@ -837,7 +837,6 @@ Public Class Docline_Converter
                             ' The marker must sit within one line; text split across two lines is not
                             ' found.
                             If Reader.ReadLine().Contains(Docline_Marker) Then
-                                Reader.Close()
                                 Is_Docline_File = True
                                 Exit While
                             End If
