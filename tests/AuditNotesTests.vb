@@ -44,6 +44,10 @@ Public Class AuditNotesTests
         Dim sFile As String = WriteCatalogue(AliasUser.OpenFolder(), "IxletecNotes.xml")
         Dim sStatFunction As String = ""
 
+        ' Readable but not writable by the alias account; blank credentials read without impersonation.
+        AliasUser.Run("chmod", "644 " & sFile)
+        Assert.Equal("Sent to x", New AuditNotesManager(sFile, AliasUser.Name, AliasUser.Password).BuildAuditNote("SENT", sStatFunction, "x"))
+        Assert.Equal("Sent to y", New AuditNotesManager(sFile, "", "").BuildAuditNote("SENT", sStatFunction, "y"))
         AliasUser.Run("chmod", "600 " & sFile)
         Assert.ThrowsAny(Of Exception)(Function() New AuditNotesManager(sFile, AliasUser.Name, AliasUser.Password))
         AliasUser.Run("chown", AliasUser.Name & " " & sFile)

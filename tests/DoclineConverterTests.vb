@@ -126,6 +126,17 @@ Public Class DoclineConverterTests
         Custom_Controls.Convert_2_XML()
         Assert.Equal(3, oForm.Docline_obj.Request_Count)
         Assert.Equal(Docline_Converter.Process_Status.Success, oForm.Docline_obj.Status_XML_Creation)
+
+        ' A page that the user may read but not write is a Docline page too.
+        AliasUser.Ensure()
+        Dim sReadOnly As String = WorkFile("readonly.html", File.ReadAllText(msSample))
+        Dim oAlias As New Org.Veltarix.Ixletec.Security.AliasAccount(AliasUser.Name, AliasUser.Password)
+        oAlias.BeginImpersonation()
+        Try
+            Assert.True(CBool(oForm.Docline_obj.Docline_File_check(sReadOnly)))
+        Finally
+            oAlias.EndImpersonation()
+        End Try
     End Sub
 
     <Fact>

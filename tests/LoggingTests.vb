@@ -21,6 +21,13 @@ Public Class LoggingTests
         oLogger.EndLogging()
         Assert.Equal({"Info|[Job1] Done.", "Error|[Job1] Broke."}, File.ReadAllLines(Path.Combine(sFolder, "app.log")))
         Assert.ThrowsAny(Of Exception)(Function() New NLogLogger(Path.Combine(sFolder, "NLog.xml")))
+
+        ' Blank credentials: the configuration is read without impersonation.
+        sFolder = AliasUser.OpenFolder()
+        oLogger = New NLogLogger(WriteNLogConfig(sFolder), "", "")
+        oLogger.LogMessage("Plain", EnNLogLevel.Level_Info)
+        oLogger.EndLogging()
+        Assert.Equal({"Info|Plain"}, File.ReadAllLines(Path.Combine(sFolder, "app.log")))
     End Sub
 
     <Fact>

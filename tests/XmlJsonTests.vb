@@ -28,7 +28,16 @@ Public Class XmlJsonTests
         XMLUtilities.ParseObjectToFile(NewBook(), sFile, Nothing, True)
         Assert.Equal("Cats & Dogs", XMLUtilities.UnparseObjectFromFile(Of Book)(sFile).Title)
         Assert.Equal("12", XMLUtilities.GetValueFromXMLFile(sFile, "Pages"))
+        ' A second write replaces the file instead of adding a second document to it.
+        XMLUtilities.ParseObjectToFile(New Book With {.Title = "Again"}, sFile)
+        Assert.Equal("Again", XMLUtilities.UnparseObjectFromFile(Of Book)(sFile).Title)
         File.Delete(sFile)
+
+        ' Two types with one short name (List`1) each get their own serializer.
+        Dim sWords As String = XMLUtilities.ParseObjectToString(New List(Of String) From {"a"})
+        Dim sNumbers As String = XMLUtilities.ParseObjectToString(New List(Of Integer) From {7})
+        Assert.Equal(7, XMLUtilities.UnparseObjectFromString(Of List(Of Integer))(sNumbers)(0))
+        Assert.Equal("a", XMLUtilities.UnparseObjectFromString(Of List(Of String))(sWords)(0))
     End Sub
 
     <Fact>

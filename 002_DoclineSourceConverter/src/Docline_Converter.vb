@@ -779,7 +779,7 @@ Public Class Docline_Converter
             dataLength = 4096
         End If
 
-        Dim fileStream As New FileStream([file], FileMode.Open)
+        Dim fileStream As New FileStream([file], FileMode.Open, FileAccess.Read)
 
         Dim buffer As Byte() = New Byte(dataLength) {}
 

@@ -33,9 +33,9 @@ Public NotInheritable Class XMLUtilities
 
         Try
 
-            ' Serializers are cached for the life of the process under this key, the short type
+            ' Serializers are cached for the life of the process under this key, the full type
             ' name. One is built on first use and every later call with the same key reuses it.
-            Dim sSerializeKey As String = GetType(T).Name
+            Dim sSerializeKey As String = GetType(T).FullName
 
             Dim olSerializer As XmlSerializer
 
@@ -72,7 +72,7 @@ Public NotInheritable Class XMLUtilities
     ''' <typeparam name="T">Object Type</typeparam>
     ''' <param name="vsXML">XML string to be transformed</param>
     ''' <param name="voAttributesOverrides">Serialization namespaces</param>
-    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.Name is used by default</param>
+    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.FullName is used by default</param>
     ''' <returns>An object of T class</returns>
     ''' <remarks></remarks>
     Public Shared Function UnparseObjectFromString(Of T)(vsXML As String, ByVal voAttributesOverrides As XmlAttributeOverrides, Optional vsSerializerUniqueName As String = "") As T
@@ -83,7 +83,7 @@ Public NotInheritable Class XMLUtilities
 
             ' The "MyXmlAttOver" suffix keeps serializers built with overrides apart from the
             ' plain one for the same type, e.g. "Book" versus "BookMyXmlAttOver".
-            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).Name & "MyXmlAttOver", vsSerializerUniqueName)
+            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).FullName & "MyXmlAttOver", vsSerializerUniqueName)
 
 
             Dim olSerializer As XmlSerializer
@@ -133,9 +133,9 @@ Public NotInheritable Class XMLUtilities
             ' a rejected path never creates a file.
             If Path.GetExtension(vsXMLFile).ToLower() = ".xml" Then
 
-                ' Append extends an existing file instead of replacing it, so writing twice to one
-                ' path leaves two XML documents in the same file. A missing file is created.
-                Using oFileStream As New FileStream(vsXMLFile, FileMode.Append)
+                ' Create replaces an existing file, so the file always holds one XML document. A
+                ' missing file is created.
+                Using oFileStream As New FileStream(vsXMLFile, FileMode.Create)
 
                     ' This encoding decides the bytes actually written. An XmlWriter wrapping a
                     ' TextWriter uses the TextWriter's encoding and ignores the one in
@@ -185,7 +185,7 @@ Public NotInheritable Class XMLUtilities
     ''' <param name="voAttributesOverrides">Namespaces</param>
     ''' <param name="voNamespaces">Namespaces</param>
     ''' <param name="doIndentXML">If true, the XML is returned formatted, indented </param>
-    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.Name is used by default</param>
+    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.FullName is used by default</param>
     ''' <remarks></remarks>
     Public Shared Sub ParseObjectToFile(Of T)(ByVal voObjectToWrite As T, ByVal vsXMLFile As String, ByVal voDesiredEncoding As Encoding, ByVal voAttributesOverrides As XmlAttributeOverrides, Optional voNamespaces As XmlSerializerNamespaces = Nothing, Optional doIndentXML As Boolean = False, Optional vsSerializerUniqueName As String = "")
 
@@ -194,7 +194,7 @@ Public NotInheritable Class XMLUtilities
             Dim oXmlSettings As New XmlWriterSettings()
             ' Same key rule as the string overloads, so a string read, a string write and a file
             ' write of one type with overrides all share one serializer.
-            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).Name & "MyXmlAttOver", vsSerializerUniqueName)
+            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).FullName & "MyXmlAttOver", vsSerializerUniqueName)
 
             Dim olSerializer As XmlSerializer
 
@@ -230,7 +230,7 @@ Public NotInheritable Class XMLUtilities
         Try
 
             Dim oXmlSettings As New XmlWriterSettings()
-            Dim sSerializeKey As String = GetType(T).Name
+            Dim sSerializeKey As String = GetType(T).FullName
 
             Dim olSerializer As XmlSerializer
 
@@ -260,7 +260,7 @@ Public NotInheritable Class XMLUtilities
     ''' <param name="vsXMLFile">XML file destination</param>
     ''' <param name="voNamespaces">Namespaces</param>
     ''' <param name="doIndentXML">If true, the XML is returned formatted, indented </param>
-    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.Name is used by default</param>
+    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.FullName is used by default</param>
     ''' <remarks></remarks>
     Public Shared Sub ParseObjectToFile(Of T)(ByVal voObjectToWrite As T, ByVal vsXMLFile As String, ByVal voAttributesOverrides As XmlAttributeOverrides, Optional voNamespaces As XmlSerializerNamespaces = Nothing, Optional doIndentXML As Boolean = False, Optional vsSerializerUniqueName As String = "")
 
@@ -313,7 +313,7 @@ Public NotInheritable Class XMLUtilities
 
             If Path.GetExtension(vsXMLFile).ToLower() = ".xml" Then
 
-                Dim sSerializeKey As String = GetType(T).Name
+                Dim sSerializeKey As String = GetType(T).FullName
 
                 Dim olSerializer As XmlSerializer
 
@@ -325,8 +325,8 @@ Public NotInheritable Class XMLUtilities
                 End If
 
                 ' Open throws FileNotFoundException when the file is missing. Unlike the writers,
-                ' this never creates a file.
-                Using oFileStream As New FileStream(vsXMLFile, FileMode.Open)
+                ' this never creates a file, and it asks for read access only.
+                Using oFileStream As New FileStream(vsXMLFile, FileMode.Open, FileAccess.Read)
 
                     ' Reading from the stream lets the byte order mark or the XML declaration
                     ' decide how the file is decoded.
@@ -423,7 +423,7 @@ Public NotInheritable Class XMLUtilities
     ''' <param name="voAttributesOverrides">Namespaces</param>
     ''' <param name="voNamespaces">Namespaces</param>
     ''' <param name="doIndentXML">If true, the XML is returned parsed and formatted</param>
-    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.Name is used by default</param>
+    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.FullName is used by default</param>
     ''' <returns>The XML</returns>
     ''' <remarks></remarks>
     Public Shared Function ParseObjectToString(Of T)(ByVal voObjectToWrite As T, ByVal voDesiredEncoding As Encoding, ByVal voAttributesOverrides As XmlAttributeOverrides, Optional voNamespaces As XmlSerializerNamespaces = Nothing, Optional doIndentXML As Boolean = False, Optional vsSerializerUniqueName As String = "") As String
@@ -435,7 +435,7 @@ Public NotInheritable Class XMLUtilities
             Dim oXmlSettings As New XmlWriterSettings()
             ' Same key as the file and read overloads with overrides, so they share the cached
             ' serializer.
-            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).Name & "MyXmlAttOver", vsSerializerUniqueName)
+            Dim sSerializeKey As String = IIf(String.IsNullOrWhiteSpace(vsSerializerUniqueName), GetType(T).FullName & "MyXmlAttOver", vsSerializerUniqueName)
 
             Dim olSerializer As XmlSerializer
 
@@ -479,7 +479,7 @@ Public NotInheritable Class XMLUtilities
         Try
 
             Dim oXmlSettings As New XmlWriterSettings()
-            Dim sSerializeKey As String = GetType(T).Name
+            Dim sSerializeKey As String = GetType(T).FullName
 
             Dim olSerializer As XmlSerializer
 
@@ -512,7 +512,7 @@ Public NotInheritable Class XMLUtilities
     ''' <param name="voObjectToWrite">Object to be serialized</param>
     ''' <param name="voNamespaces">Namespaces</param>
     ''' <param name="doIndentXML">If true, the XML is returned parsed and formatted</param>
-    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.Name is used by default</param>
+    ''' <param name="vsSerializerUniqueName">Serializer unique name. If it isn´t provided, T.FullName is used by default</param>
     ''' <returns>The XML</returns>
     ''' <remarks></remarks>
     Public Shared Function ParseObjectToString(Of T)(ByVal voObjectToWrite As T, ByVal voAttributesOverrides As XmlAttributeOverrides, Optional voNamespaces As XmlSerializerNamespaces = Nothing, Optional doIndentXML As Boolean = False, Optional vsSerializerUniqueName As String = "") As String

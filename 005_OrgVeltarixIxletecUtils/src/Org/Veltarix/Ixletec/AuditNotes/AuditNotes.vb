@@ -56,12 +56,14 @@ Namespace Global.Org.Veltarix.Ixletec.AuditNotes
             AppStatLocation = vsStatLocation
             AppTimezoneID = vsTimezoneID
 
-            ' Both credentials must be non-blank for the catalogue to be read at all; otherwise
-            ' moAuditNotes stays Nothing and the Build methods throw on first use.
+            ' Both credentials must be non-blank for the catalogue to be read under impersonation;
+            ' otherwise it is read under the caller's own account.
             If Not String.IsNullOrWhiteSpace(vsUserForImperson) And Not String.IsNullOrWhiteSpace(vsPasswordForImperson) Then
                 mbImpersonate = True
                 msUserName = vsUserForImperson
                 msPassword = vsPasswordForImperson
+                ReadAuditNotesFile(vsXMLNotesFile)
+            Else
                 ReadAuditNotesFile(vsXMLNotesFile)
             End If
 

@@ -80,7 +80,8 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                 ReadLogConfiguration(vsConfigFile)
 
             Else
-                '' Error with empty imperson. data inputed
+                '' No impersonation - Error with empty imperson. data inputed
+                ReadLogConfiguration(vsConfigFile)
             End If
 
         End Sub
