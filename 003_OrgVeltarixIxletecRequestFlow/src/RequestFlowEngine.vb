@@ -768,7 +768,7 @@ Public Class RequestFlowEngine
                                     sAuditUpdateData = oNextRow("AUDIT_UPDATE_DATA").ToString
 
                                     'Replace all the tokens from the SQL sentence for the actual values (replace for actual values from the request data and Library data)
-                                    sSqlUpdate = ReplaceTokensInSqlString(sUpdateSqlExpression)
+                                    sSqlUpdate = ReplaceTokensInSqlString(sUpdateSqlExpression, oDBTransaction)
 
                                     If String.IsNullOrWhiteSpace(sSqlUpdate) Or Not String.IsNullOrWhiteSpace(msErrorDesc) Then
                                         Throw New Exception(msErrorDesc)
@@ -797,7 +797,7 @@ Public Class RequestFlowEngine
                                                 If String.IsNullOrWhiteSpace(AuditNotesHandler.AppStatLocation) Then AuditNotesHandler.AppStatLocation = msStatusLocation
                                                 If String.IsNullOrWhiteSpace(AuditNotesHandler.AppTimezoneID) And Not String.IsNullOrWhiteSpace(msAppTimeZoneId) _
                                                     Then AuditNotesHandler.AppTimezoneID = msAppTimeZoneId
-                                                If Not String.IsNullOrWhiteSpace(sAuditUpdateData) Then sAuditUpdateData = ReplaceTokensInSqlString(sAuditUpdateData)
+                                                If Not String.IsNullOrWhiteSpace(sAuditUpdateData) Then sAuditUpdateData = ReplaceTokensInSqlString(sAuditUpdateData, oDBTransaction)
 
                                                 If Not String.IsNullOrWhiteSpace(sAuditUpdateSubCode) Then
                                                     sAuditNote = AuditNotesHandler.BuildAuditSubNote(sAuditUpdateCode, sAuditUpdateSubCode, sErrorMsg, sAuditUpdateData)
@@ -906,7 +906,7 @@ Public Class RequestFlowEngine
                                     ReDim Preserve moDetailInfoMesages(moDetailInfoMesages.Count)
                                     moDetailInfoMesages(moDetailInfoMesages.Count - 1) = "Starting evaluation of Expression: " & sEventSQLExpr
 
-                                    sEventSQLExpr = ReplaceTokensInSqlString(sEventSQLExpr)
+                                    sEventSQLExpr = ReplaceTokensInSqlString(sEventSQLExpr, oDBTransaction)
                                     bEvalNextEvents = EvaluateEventSQLExpression(sEventSQLExpr, oDBConnection, oDBTransaction)
 
                                     ReDim Preserve moDetailInfoMesages(moDetailInfoMesages.Count)
@@ -1591,8 +1591,9 @@ Public Class RequestFlowEngine
     ''' Replace all the tokens of the Sql Query/Update with the corresponding for actual values from the Request data
     ''' </summary>
     ''' <param name="vsSqlQueryOrExpression">Any SQL Statment (Update, Select, Expression or Delete) or SP that takes values from the Request Data to execute.</param>
+    ''' <param name="voDBTransaction">The open transaction, if any: the Library and TimeZone lookups then run inside it, on its connection.</param>
     ''' <returns>The SQL Sentence with all the tokens replace by the actual values from the request data and from the Library/Instance TimeZone data.</returns>
-    Private Function ReplaceTokensInSqlString(ByVal vsSqlQueryOrExpression As String) As String
+    Private Function ReplaceTokensInSqlString(ByVal vsSqlQueryOrExpression As String, Optional ByVal voDBTransaction As SqlTransaction = Nothing) As String
         Dim sTimeZoneId As String = ""
         Dim sShortDateVal As String = ""
         Dim iLibraryId As Integer = -1
@@ -1622,7 +1623,7 @@ Public Class RequestFlowEngine
                     Case "${QUEUE_TYPE}" 'Queue Type
                         sSqlUpdate = Regex.Replace(sSqlUpdate, "\" & sToken, "N'" & Replace(msQueueType, "'", "''") & "'", RegexOptions.IgnoreCase)
                     Case "${LIBRARY_ID}", "${LIBRARY_SYMBOL}" 'LibraryId or library Symbol of the request
-                        If GetLibraryIdAndSymbol(iLibraryId, sLibrarySymbol) Then
+                        If GetLibraryIdAndSymbol(iLibraryId, sLibrarySymbol, voDBTransaction) Then
                             If sToken = "${LIBRARY_ID}" Then
                                 sSqlUpdate = Regex.Replace(sSqlUpdate, "\" & sToken, iLibraryId.ToString, RegexOptions.IgnoreCase)
                             ElseIf sToken = "${LIBRARY_SYMBOL}" Then
@@ -1640,10 +1641,10 @@ Public Class RequestFlowEngine
                          "${INSTANCE_DATE}", "${INSTANCE_DATETIME}", "${INSTANCE_TIME}"
                         If sToken = "${LIBRARY_TZ_DATE}" Or sToken = "${LIBRARY_TZ_DATETIME}" Or sToken = "${LIBRARY_TZ_TIME}" Then
                             'Library Timezone
-                            sTimeZoneId = GetLibraryTimezoneId()
+                            sTimeZoneId = GetLibraryTimezoneId(voDBTransaction)
                         ElseIf sToken = "${SUPPLIER_TZ_DATE}" Or sToken = "${SUPPLIER_TZ_DATETIME}" Or sToken = "${SUPPLIER_TZ_TIME}" Then
                             'Supplier Timezone
-                            sTimeZoneId = GetSupplierTimezoneId()
+                            sTimeZoneId = GetSupplierTimezoneId(voDBTransaction)
                         End If
 
                         If Not String.IsNullOrWhiteSpace(msAppTimeZoneId) AndAlso
@@ -1877,8 +1878,9 @@ Public Class RequestFlowEngine
     ''' </summary>
     ''' <param name="viLibraryID">output/returned parameter with the value of the Library's Id from ID_REQUEST.librari_id</param>
     ''' <param name="vsLibrarySymbol">output/returned parametery with the value of the library_symbol from ID_LIBRARY.library_symbol</param>
+    ''' <param name="voDBTransaction">The open transaction to read within (on its connection), or Nothing to read on a new connection.</param>
     ''' <returns>Boolean value indicating whether the function foudn a LibraryId and LibrarySymbol for the current request or not.</returns>
-    Private Function GetLibraryIdAndSymbol(ByRef viLibraryID As Integer, ByRef vsLibrarySymbol As String) As Boolean
+    Private Function GetLibraryIdAndSymbol(ByRef viLibraryID As Integer, ByRef vsLibrarySymbol As String, Optional ByVal voDBTransaction As SqlTransaction = Nothing) As Boolean
         Dim oDBConnection As SqlConnection = Nothing
         Dim oDBReader As SqlDataReader
         Dim sSql As String = ""
@@ -1889,11 +1891,12 @@ Public Class RequestFlowEngine
             sDBSchema = DBConnectionSettings.DBSchemaName
 
             'GET THE LIBRARY DATA OF THE REQUEST FROM ID_LIBRARY AND ID_REQUEST
-            If DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
+            If voDBTransaction IsNot Nothing Then oDBConnection = voDBTransaction.Connection
+            If oDBConnection IsNot Nothing OrElse DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
                 Try
                     sSql = "SELECT R.LIBRARY_ID, L.LIBRARY_SYMBOL FROM " & sDBSchema & "ID_LIBRARY L INNER JOIN " & sDBSchema & "ID_REQUEST R " _
                                & "   ON L.LIBRARY_ID = R.LIBRARY_ID WHERE R.REQUEST_NUMBER = @reqNum "
-                    Using oCmdGetLibData As New SqlCommand(sSql, oDBConnection)
+                    Using oCmdGetLibData As New SqlCommand(sSql, oDBConnection, voDBTransaction)
                         oCmdGetLibData.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
                         oCmdGetLibData.Parameters("@reqNum").Value = msRequestNumber
                         oDBReader = oCmdGetLibData.ExecuteReader()
@@ -1905,7 +1908,7 @@ Public Class RequestFlowEngine
                         oDBReader.Close()
                     End Using
                 Finally
-                    oDBConnection.Close()
+                    If voDBTransaction Is Nothing Then oDBConnection.Close()
                 End Try
             Else
                 msErrorDesc &= vbCrLf & " - Error in function 'GetLibraryIdAndSymbol'"
@@ -1923,7 +1926,7 @@ Public Class RequestFlowEngine
     ''' Get the alphabetic value of the TimezoneId field from the ID_LIBRARY table for the library of the current request that is being processed by the Request Flow.
     ''' </summary>
     ''' <returns>String representing the alphabetic Timezone Id (as listed in ID_TIMEZONE)</returns>
-    Private Function GetLibraryTimezoneId() As String
+    Private Function GetLibraryTimezoneId(Optional ByVal voDBTransaction As SqlTransaction = Nothing) As String
         Dim oDBConnection As SqlConnection = Nothing
         Dim oDBReader As SqlDataReader
         Dim sSql As String = ""
@@ -1934,11 +1937,12 @@ Public Class RequestFlowEngine
             sDBSchema = DBConnectionSettings.DBSchemaName
 
             'GET THE TIMEZONE OF THE LIBRARY OF THE REQUEST
-            If DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
+            If voDBTransaction IsNot Nothing Then oDBConnection = voDBTransaction.Connection
+            If oDBConnection IsNot Nothing OrElse DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
                 Try
                     sSql = "SELECT TIMEZONE FROM " & sDBSchema & "ID_LIBRARY L INNER JOIN " & sDBSchema & "ID_REQUEST R " _
                                & "   ON L.LIBRARY_ID = R.LIBRARY_ID WHERE R.REQUEST_NUMBER = @reqNum "
-                    Using oCmdGetLibData As New SqlCommand(sSql, oDBConnection)
+                    Using oCmdGetLibData As New SqlCommand(sSql, oDBConnection, voDBTransaction)
                         oCmdGetLibData.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
                         oCmdGetLibData.Parameters("@reqNum").Value = msRequestNumber
                         oDBReader = oCmdGetLibData.ExecuteReader()
@@ -1946,7 +1950,7 @@ Public Class RequestFlowEngine
                         oDBReader.Close()
                     End Using
                 Finally
-                    oDBConnection.Close()
+                    If voDBTransaction Is Nothing Then oDBConnection.Close()
                 End Try
             Else
                 msErrorDesc &= vbCrLf & " - Error in function 'GetLibraryTimezoneId'"
@@ -1964,7 +1968,7 @@ Public Class RequestFlowEngine
     ''' Get the alphabetic value of the TimezoneId field from the ID_SUPPLIER table for the supplier of the current request that is being processed by the Request Flow.
     ''' </summary>
     ''' <returns>String representing the alphabetic Timezone Id (as listed in ID_TIMEZONE)</returns>
-    Private Function GetSupplierTimezoneId() As String
+    Private Function GetSupplierTimezoneId(Optional ByVal voDBTransaction As SqlTransaction = Nothing) As String
         Dim oDBConnection As SqlConnection = Nothing
         Dim oDBReader As SqlDataReader
         Dim sSql As String = ""
@@ -1975,11 +1979,12 @@ Public Class RequestFlowEngine
             sDBSchema = DBConnectionSettings.DBSchemaName
 
             'GET THE TIMEZONE OF THE SUPPLIER OF THE REQUEST
-            If DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
+            If voDBTransaction IsNot Nothing Then oDBConnection = voDBTransaction.Connection
+            If oDBConnection IsNot Nothing OrElse DatabaseConnectionManager.EstablishDBConnection(DBConnectionSettings, oDBConnection, msErrorDesc) Then
                 Try
                     sSql = "SELECT TIMEZONE FROM " & sDBSchema & "ID_SUPPLIER S INNER JOIN " & sDBSchema & "ID_DELIVERY D   " _
                                & " ON S.SUPPLIER_CODE = D.SUPPLIER_CODE_1 WHERE D.REQUEST_NUMBER = @reqNum "
-                    Using oCmdGetSupplierTimezone As New SqlCommand(sSql, oDBConnection)
+                    Using oCmdGetSupplierTimezone As New SqlCommand(sSql, oDBConnection, voDBTransaction)
                         oCmdGetSupplierTimezone.Parameters.Add("@reqNum", SqlDbType.NChar, 12)
                         oCmdGetSupplierTimezone.Parameters("@reqNum").Value = msRequestNumber
                         oDBReader = oCmdGetSupplierTimezone.ExecuteReader()
@@ -1987,7 +1992,7 @@ Public Class RequestFlowEngine
                         oDBReader.Close()
                     End Using
                 Finally
-                    oDBConnection.Close()
+                    If voDBTransaction Is Nothing Then oDBConnection.Close()
                 End Try
             Else
                 msErrorDesc &= vbCrLf & " - Error in function 'GetSupplierTimezoneId'"
