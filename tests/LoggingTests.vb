@@ -50,6 +50,7 @@ Public Class LoggingTests
         Assert.Contains("Application Message : first", sText)
 
         oLogger.BackupAppLog(1)
+        oLogger.BackupAppLog(4096)
         Assert.True(File.Exists(Path.Combine(sFolder, "App.log")))
         oLogger.BackupAppLog(0)
         oLogger.WriteToAppLog("second")

@@ -315,7 +315,7 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                             ' A missing log file makes Length throw. That reaches the Catch below,
                             ' which logs it and rethrows.
                             oFileInfo = New System.IO.FileInfo(sLogFilePath)
-                            iMaxLogFileSizeToBytes = viMaxLogFileSize * 1024 * 1024
+                            iMaxLogFileSizeToBytes = CLng(viMaxLogFileSize) * 1024 * 1024
 
                             If oFileInfo.Length > iMaxLogFileSizeToBytes Then
                                 sArchiveLogFilePath = GetUniqueBackupFileName(sLogsDir, sLogFileName)
