@@ -62,10 +62,9 @@ Namespace Global.Org.Veltarix.Ixletec.AuditNotes
                 mbImpersonate = True
                 msUserName = vsUserForImperson
                 msPassword = vsPasswordForImperson
-                ReadAuditNotesFile(vsXMLNotesFile)
-            Else
-                ReadAuditNotesFile(vsXMLNotesFile)
             End If
+
+            ReadAuditNotesFile(vsXMLNotesFile)
 
         End Sub
 #End Region

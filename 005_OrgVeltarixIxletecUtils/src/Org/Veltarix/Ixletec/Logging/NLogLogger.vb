@@ -77,12 +77,11 @@ Namespace Global.Org.Veltarix.Ixletec.Logging
                 msUserName = vsUserForImperson
                 msPassword = vsPasswordForImperson
 
-                ReadLogConfiguration(vsConfigFile)
-
             Else
                 '' No impersonation - Error with empty imperson. data inputed
-                ReadLogConfiguration(vsConfigFile)
             End If
+
+            ReadLogConfiguration(vsConfigFile)
 
         End Sub
 
